@@ -418,7 +418,7 @@ Public Class frmDalrodor
             ' All panels were removed above, so numbering can restart without clashing names.
             intPanel = 0
             For intLoop As Integer = 0 To .PresonKeys.Count - 1
-                Dim strPersonFile As String = cFileIO.GetFileName(.PresonKeys(intLoop))
+                Dim strPersonFile As String = cFileIO.GetFileName(.PersonKey(intLoop), True)
                 ' A person whose file is missing is reported and skipped, so the loaded group can
                 ' have fewer panels than it lists.
                 If strPersonFile = "" Then

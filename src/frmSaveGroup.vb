@@ -66,7 +66,7 @@ Public Class frmSaveGroup
             For i As Integer = 0 To .PresonKeys.Count - 1
                 clbMembersList.Items.Add(.PersonNames(i), True)
                 ' A member key starting with "PRV" locks the group private.
-                If .Item(i).Substring(0, 3) = "PRV" Then
+                If .PersonKey(i).Substring(0, 3) = "PRV" Then
                     chkGCmn.Enabled = False
                 End If
             Next
