@@ -630,11 +630,12 @@ Public Class ucDalrodorBoard
 
     '入力をできないようにする
     Private Sub SetEnabled(ByVal pEnabled As Boolean)
-        txtName.Enabled = pEnabled
+        ' The certified-only inputs stay as SetControls left them in the trial version.
+        txtName.Enabled = pEnabled And bCertified
         dtBirth.Enabled = pEnabled
         dtBirthTime.Enabled = pEnabled
-        cmbType.Enabled = pEnabled
-        btnLoad.Enabled = pEnabled
+        cmbType.Enabled = pEnabled And bCertified
+        btnLoad.Enabled = pEnabled And bCertified
         btnReset.Enabled = pEnabled
         btnCalc.Enabled = pEnabled
         btnUnlock.Enabled = Not pEnabled

@@ -54,4 +54,48 @@ Friend Module Ui
                    f.DialogResult = result
                End Sub
     End Function
+
+    ''' <summary>
+    ''' Starts the main window as the program does: the licence dialog comes first and is left
+    ''' with a trial start. certified then sets the window's certified flag, as the licence dialog's
+    ''' OK would have, and the panels follow it.
+    ''' </summary>
+    Public Function OpenMain(Optional ByVal certified As Boolean = False) As frmDalrodor
+        clsSettings.GetInstance.Limit = 50
+        Answer(Sub(f) CType(f, frmCertify).btnUseTry.PerformClick())
+        Dim main As New frmDalrodor
+        main.Show()
+        If certified Then
+            GetType(frmDalrodor).GetField("bCertified", Hidden).SetValue(main, True)
+            GetType(frmDalrodor).GetMethod("SetControls", Hidden).Invoke(main, Nothing)
+            main.uctDalrodor01.Certified = True
+        End If
+        Return main
+    End Function
+
+    ''' <summary>Types a birth date into a board and presses 基本波動点を表示.</summary>
+    Public Sub Calc(ByVal board As ucDalrodorBoard, ByVal birth As Date, Optional ByVal type As Integer = 0)
+        board.dtBirth.Value = birth
+        board.cmbType.SelectedIndex = type
+        board.btnCalc.PerformClick()
+    End Sub
+
+    Private ReadOnly Hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+
+    ''' <summary>Raises a protected On... event method of a control, as the user's action would.</summary>
+    Public Sub Raise(ByVal ctl As Control, ByVal onMethod As String, ByVal args As EventArgs)
+        Dim m = ctl.GetType().GetMethod(onMethod, Hidden)
+        m.Invoke(ctl, New Object() {args})
+    End Sub
+
+    ''' <summary>Drags a board's zoom graph scroll bar to pos.</summary>
+    Public Sub ScrollZoom(ByVal b As ucDalrodorBoard, ByVal pos As Integer)
+        b.pnlGrpZoom.AutoScrollPosition = New Drawing.Point(pos, 0)
+        Raise(b.pnlGrpZoom, "OnScroll", New ScrollEventArgs(ScrollEventType.ThumbPosition, 0, pos, ScrollOrientation.HorizontalScroll))
+    End Sub
+
+    ''' <summary>A private field of one of the program's objects.</summary>
+    Public Function Field(ByVal obj As Object, ByVal name As String) As Object
+        Return obj.GetType().GetField(name, Hidden).GetValue(obj)
+    End Function
 End Module
