@@ -53,3 +53,105 @@ Public Class BoardMoveTests
                End Sub)
     End Sub
 End Class
+
+Public Class NoteTests
+    <Fact>
+    Public Sub NotesAreKeptPerYearAndMarked()
+        Ui.Run(Sub()
+                   Dim b = Ui.OpenMain().uctDalrodor01
+                   Ui.Calc(b, #5/1/1980#)
+                   b.btnEventsSwitch.PerformClick()
+                   Assert.True(b.lstYear.Visible)
+                   Assert.Equal(121, b.lstYear.Items.Count)
+                   b.lstYear.SelectedIndex = 20
+                   b.txtEvent.Text = "結婚"
+                   b.lstYear.SelectedIndex = 21
+                   Assert.Equal("2000 *", b.lstYear.Items(20).ToString())
+                   Assert.Equal("2001", b.lstYear.Items(21).ToString())
+                   Assert.Equal("2001年", b.lblStep.Text)
+
+                   b.chkAutoSave.Checked = False
+                   Assert.True(b.btnUpdate.Enabled)
+                   b.txtEvent.Text = "転職"
+                   b.btnRewind.PerformClick()
+                   Assert.Equal("", b.txtEvent.Text)
+                   b.txtEvent.Text = "転職"
+                   b.lstYear.SelectedIndex = 22
+                   Assert.Equal("2001", b.lstYear.Items(21).ToString())
+                   b.lstYear.SelectedIndex = 21
+                   b.txtEvent.Text = "転職"
+                   b.btnUpdate.PerformClick()
+                   Assert.Equal("2001 *", b.lstYear.Items(21).ToString())
+                   b.lstYear.SelectedIndex = 20
+                   Assert.Equal("結婚", b.txtEvent.Text)
+               End Sub)
+    End Sub
+End Class
+
+Public Class PanelTests
+    <Fact>
+    Public Sub PanelsShowRelationsMoveSyncAndGo()
+        Ui.Run(Sub()
+                   Dim main = Ui.OpenMain(True)
+                   main.btnAddPanel.PerformClick()
+                   Assert.Equal(2, main.flpMain.Controls.Count)
+                   Dim a = main.uctDalrodor01
+                   Dim b As ucDalrodorBoard = main.flpMain.Controls(1)
+                   Ui.Calc(a, #5/1/1980#)
+                   Ui.Calc(b, #1/1/1990#)
+                   Dim wa = a.WaveOuter, wb = b.WaveOuter
+                   Assert.Equal(6, wa)
+                   Dim rel = If((wa + wb) Mod 12 = 0, 12, (wa + wb) Mod 12).ToString()
+                   Assert.Equal("－", a.lblDUpside.Text)
+                   Assert.Equal(rel, a.lblDDownside.Text)
+                   Assert.Equal(rel, b.lblDUpside.Text)
+                   Assert.Equal("－", b.lblDDownside.Text)
+                   Assert.False(a.CanUp)
+                   Assert.True(b.CanUp)
+
+                   b.btnUp.PerformClick()
+                   Assert.Same(b, main.flpMain.Controls(0))
+                   Assert.True(a.CanUp)
+                   Assert.False(a.CanDown)
+
+                   a.chkSync.Checked = True
+                   b.chkSync.Checked = True
+                   Ui.ScrollZoom(b, 1200)
+                   Assert.Equal("2013年", b.lblStep.Text)
+                   Assert.Equal("2013年", a.lblStep.Text)
+
+                   Ui.Answer(Ui.Box(DialogResult.No))
+                   b.btnDelete.PerformClick()
+                   Assert.Equal(2, main.flpMain.Controls.Count)
+                   Ui.Answer(Ui.Box(DialogResult.Yes))
+                   b.btnDelete.PerformClick()
+                   Assert.Equal(1, main.flpMain.Controls.Count)
+                   Assert.Equal({"確認", "確認"}, Ui.Seen)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AllPanelsSyncShrinkAndGoTogether()
+        Ui.Run(Sub()
+                   Dim main = Ui.OpenMain(True)
+                   main.btnAddPanel.PerformClick()
+                   main.btnAddPanel.PerformClick()
+                   Dim boards = main.flpMain.Controls.OfType(Of ucDalrodorBoard).ToList()
+                   main.btnSync.PerformClick()
+                   Assert.True(boards.All(Function(x) x.Sync))
+                   Assert.Equal("連動解除", main.btnSync.Text)
+                   main.btnSync.PerformClick()
+                   Assert.True(boards.All(Function(x) Not x.Sync))
+                   main.btnShow.PerformClick()
+                   Assert.True(boards.All(Function(x) Not x.ShowGraph AndAlso x.Height = 35))
+                   Assert.Equal("すべて再表示", main.btnShow.Text)
+                   main.btnShow.PerformClick()
+                   Assert.True(boards.All(Function(x) x.ShowGraph))
+
+                   Ui.Answer(Ui.Box(DialogResult.Yes))
+                   main.btnRemove.PerformClick()
+                   Assert.Equal(0, main.flpMain.Controls.Count)
+                   Assert.Equal({"削除確認"}, Ui.Seen)
+               End Sub)
+    End Sub
+End Class
