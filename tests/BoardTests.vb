@@ -28,6 +28,29 @@ Public Class BoardTests
                    Assert.False(b.btnLoad.Enabled)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub CalcTypesUseTheBirthTimeOnlyWhenTimed()
+        Ui.Run(Sub()
+                   Dim b = Ui.OpenMain(True).uctDalrodor01
+                   b.dtBirthTime.Value = Date.Parse("08:00:00")
+                   Ui.Calc(b, #2/4/2020#, 1)
+                   Assert.Equal("七赤金星", b.lblDStarYaer.Text)
+                   Assert.Equal(#2/4/2020#, b.BirthDay)
+                   Assert.NotEqual("-", b.lblDWaveInner.Text)
+                   Assert.NotEqual("-", b.lblDDiff.Text)
+                   b.btnUnlock.PerformClick()
+                   Ui.Calc(b, #2/4/2020#, 2)
+                   Assert.Equal("八白土星", b.lblDStarYaer.Text)
+                   Assert.Equal(#2/4/2020 8:00:00 AM#, b.BirthDay)
+                   b.btnUnlock.PerformClick()
+                   Ui.Calc(b, #2/4/2020#, 0)
+                   Assert.Equal("八白土星", b.lblDStarYaer.Text)
+                   b.btnUnlock.PerformClick()
+                   b.btnReset.PerformClick()
+                   Assert.Equal(TimeSpan.Zero, b.dtBirthTime.Value.TimeOfDay)
+               End Sub)
+    End Sub
 End Class
 
 Public Class BoardMoveTests
