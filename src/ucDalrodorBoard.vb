@@ -903,8 +903,9 @@ Public Class ucDalrodorBoard
             chkShowIn.Checked = .ShowInside
             dtBirth.Value = .BirthDay
             dtBirthTime.Value = .BirthDay
-            ' If any notes are loaded, cEvents is not empty, so UpdateBoard shows them instead of
+            ' The person's notes replace the board's, so UpdateBoard shows them instead of
             ' creating empty ones.
+            cEvents.Clear()
             cEvents.AddRange(.Events)
         End With
 

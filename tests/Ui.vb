@@ -98,4 +98,15 @@ Friend Module Ui
     Public Function Field(ByVal obj As Object, ByVal name As String) As Object
         Return obj.GetType().GetField(name, Hidden).GetValue(obj)
     End Function
+
+    ''' <summary>Empties the Data folder the program keeps its people and groups in.</summary>
+    Public Function ClearData() As String
+        Dim dir = IO.Path.Combine(Application.StartupPath, "Data")
+        If IO.Directory.Exists(dir) Then
+            For Each f In IO.Directory.GetFiles(dir)
+                IO.File.Delete(f)
+            Next
+        End If
+        Return dir
+    End Function
 End Module
