@@ -80,7 +80,8 @@ Public MustInherit Class clsMemory
 
     Public ReadOnly Property RegistDate() As Date
         Get
-            Return Date.FromOADate(Convert.ToInt64(strKey.Substring(3, strKey.Length - 3), 16) / 1000000)
+            ' The ten hex digits MakeKey wrote after the prefix; a group's two category digits follow them.
+            Return Date.FromOADate(Convert.ToInt64(strKey.Substring(3, 10), 16) / 1000000)
         End Get
     End Property
 

@@ -355,6 +355,8 @@ Public Class frmDalrodor
             Exit Sub
         End If
 
+        ' Rebuilt from the saved group each time, so no member names of an earlier save are left.
+        cGroupNew = cGroupOrg.Clone
         With cGroupNew
             .Name = txtName.Text
             .AllSync = bAllSync
