@@ -459,18 +459,21 @@ Public Class frmDalrodor
     Private Sub PrintScreen_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintScreen.PrintPage
         Dim sngZoom As Single = 1
         Dim sngMargin As Single = 20
+        ' Mono gives a printer page no visible clip; the margin bounds stand in for it there.
+        Dim rctPage As RectangleF = e.Graphics.VisibleClipBounds
+        If rctPage.IsEmpty Then rctPage = e.MarginBounds
 
         With PrintImage
             ' The zoom is first set so the image plus a margin on both sides fits the page width.
             ' For example, an image 1240 wide plus 40 of margin on a 1000 wide page gives a zoom
             ' of 0.78125.
-            If .Width + (sngMargin * 2) > e.Graphics.VisibleClipBounds.Width Then
-                sngZoom = e.Graphics.VisibleClipBounds.Width / (.Width + (sngMargin * 2))
+            If .Width + (sngMargin * 2) > rctPage.Width Then
+                sngZoom = rctPage.Width / (.Width + (sngMargin * 2))
             End If
             ' If the height plus the top margin still overflows, the zoom is worked out from the
             ' height alone.
-            If (.Height + sngMargin) * sngZoom > e.Graphics.VisibleClipBounds.Height Then
-                sngZoom = e.Graphics.VisibleClipBounds.Height / (.Height + sngMargin)
+            If (.Height + sngMargin) * sngZoom > rctPage.Height Then
+                sngZoom = rctPage.Height / (.Height + sngMargin)
             End If
 
             ' The timestamp is drawn at the page origin, inside the top margin.
