@@ -100,7 +100,7 @@ Public MustInherit Class clsMemory
 
             strKey = pFileName.Substring(0, 13 + intExt)
 
-            While Not Regex.IsMatch(strKey.Last, "[1-9A-F]")
+            While Not Regex.IsMatch(strKey.Last, "[0-9A-F]")
                 strKey = strKey.Substring(0, strKey.Length - 1)
             End While
 
