@@ -62,6 +62,7 @@ Public Class BoardMoveTests
                    Ui.ScrollZoom(b, 1200)
                    Assert.Equal("2003年", b.lblStep.Text)
                    Assert.Equal(" 23歳", b.lblAge.Text)
+                   Assert.Equal(288 + 120, b.pnlFrame.Left)
                    Assert.StartsWith("2003", b.lblYear.Text)
                    Assert.Equal("2003", CType(b.lstYear.SelectedItem, clsEvents).Year.ToString())
                    Ui.Raise(b.picAll, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 138, 50, 0))

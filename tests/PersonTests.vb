@@ -13,6 +13,16 @@ Public Class PersonTests
         b.btnSave.PerformClick()
     End Sub
 
+    ''' <summary>Calculates 山田太郎 on a board and notes 結婚 for the year 2000.</summary>
+    Private Shared Sub Taro(ByVal b As ucDalrodorBoard)
+        b.txtName.Text = "山田太郎"
+        Ui.Calc(b, #5/1/1980#)
+        b.btnEventsSwitch.PerformClick()
+        b.lstYear.SelectedIndex = 20
+        b.txtEvent.Text = "結婚"
+        b.lstYear.SelectedIndex = 21
+    End Sub
+
     <Fact>
     Public Sub SavePersonWritesAnEncryptedFileAndMarksTheBoard()
         Ui.Run(Sub()
@@ -22,12 +32,7 @@ Public Class PersonTests
                    b.btnSave.PerformClick()
                    Assert.Equal({"個人データ保存"}, Ui.Seen)
 
-                   b.txtName.Text = "山田太郎"
-                   Ui.Calc(b, #5/1/1980#)
-                   b.btnEventsSwitch.PerformClick()
-                   b.lstYear.SelectedIndex = 20
-                   b.txtEvent.Text = "結婚"
-                   b.lstYear.SelectedIndex = 21
+                   Taro(b)
                    Assert.True(b.lblSaveState.Visible)
                    SaveBoard(b, "やまだ")
                    Assert.False(b.lblSaveState.Visible)
@@ -88,12 +93,7 @@ Public Class PersonTests
                    Assert.Equal({"ファイルがありません"}, items)
                    Assert.Equal("", a.PersonName)
 
-                   a.txtName.Text = "山田太郎"
-                   Ui.Calc(a, #5/1/1980#)
-                   a.btnEventsSwitch.PerformClick()
-                   a.lstYear.SelectedIndex = 20
-                   a.txtEvent.Text = "結婚"
-                   a.lstYear.SelectedIndex = 21
+                   Taro(a)
                    SaveBoard(a, "やまだ")
                    main.btnAddPanel.PerformClick()
                    Dim b As ucDalrodorBoard = main.flpMain.Controls(1)
