@@ -687,8 +687,9 @@ Public Class ucDalrodorBoard
         If bCng Then
             cEvent.Events = txtEvent.Text
             ' Set before the remove so that lstYear_SelectedValueChanged ignores the selection
-            ' change the remove causes.
-            bRemove = True
+            ' change the remove causes. Only removing the selected item changes the selection, so
+            ' an auto-save from moving to another year leaves the flag off.
+            bRemove = (lstYear.SelectedIndex = intIdx)
             With lstYear
                 ' The list item is replaced by cEvent itself rather than edited in place.
                 ' PutDataFromBoard reads notes from lstYear, so lstYear, not cEvents, holds the
@@ -1820,13 +1821,14 @@ Public Class ucDalrodorBoard
 
     '出来事メモのスクロール位置調整
     Private Sub MoveEventList(ByVal pYear As Integer)
-        '自動スクロールであることを伝えておく
-        bAuto = True
         ' bAuto tells lstYear_SelectedValueChanged that this selection came from code, so it
         ' neither scrolls this panel nor raises MoveGraph again. Without it, synced panels would
-        ' echo each move back and forth.
+        ' echo each move back and forth. It is set only when the selection really changes, since
+        ' selecting the item already selected raises no event to use it up.
         For i As Integer = 0 To lstYear.Items.Count - 1
             If CType(lstYear.Items(i), clsEvents).Year = pYear Then
+                '自動スクロールであることを伝えておく
+                bAuto = (lstYear.SelectedIndex <> i)
                 lstYear.SelectedIndex = i
                 Exit For
             End If

@@ -93,6 +93,10 @@ Public Class NoteTests
                    Assert.Equal("2000 *", b.lstYear.Items(20).ToString())
                    Assert.Equal("2001", b.lstYear.Items(21).ToString())
                    Assert.Equal("2001年", b.lblStep.Text)
+                   b.lstYear.SelectedIndex = 20
+                   Assert.Equal("2000年", b.lblStep.Text)
+                   Assert.Equal("結婚", b.txtEvent.Text)
+                   b.lstYear.SelectedIndex = 21
 
                    b.chkAutoSave.Checked = False
                    Assert.True(b.btnUpdate.Enabled)
@@ -108,6 +112,11 @@ Public Class NoteTests
                    Assert.Equal("2001 *", b.lstYear.Items(21).ToString())
                    b.lstYear.SelectedIndex = 20
                    Assert.Equal("結婚", b.txtEvent.Text)
+                   ' A drag ends with several scroll events at one position.
+                   Ui.ScrollZoom(b, 1200)
+                   Ui.ScrollZoom(b, 1200)
+                   b.lstYear.SelectedIndex = 30
+                   Assert.Equal("2010年", b.lblStep.Text)
                End Sub)
     End Sub
 End Class
