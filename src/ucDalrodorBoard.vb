@@ -516,6 +516,8 @@ Public Class ucDalrodorBoard
 
         '現在表示しているメモを保存する（自動）
         SaveEvent(chkAutoSave.Checked, False)
+        ' A click on the selected year can save it and so leave no selection, as 更新 does.
+        If lstYear.SelectedIndex < 0 Then Exit Sub
 
         'リストで選択されたメモを表示する
         intIdx = lstYear.SelectedIndex

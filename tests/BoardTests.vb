@@ -117,6 +117,18 @@ Public Class NoteTests
                    Ui.ScrollZoom(b, 1200)
                    b.lstYear.SelectedIndex = 30
                    Assert.Equal("2010年", b.lblStep.Text)
+                   ' A click on the year already selected, with a note typed and auto-save on.
+                   b.chkAutoSave.Checked = True
+                   b.txtEvent.Text = "留学"
+                   Ui.Raise(b.lstYear, "OnSelectedValueChanged", EventArgs.Empty)
+                   Assert.Equal("2010 *", b.lstYear.Items(30).ToString())
+                   Assert.Equal("留学", b.txtEvent.Text)
+                   Assert.Equal("2010年", b.lblStep.Text)
+                   b.lstYear.SelectedIndex = 31
+                   Assert.Equal("2011年", b.lblStep.Text)
+                   b.lstYear.SelectedIndex = 30
+                   Assert.Equal("2010年", b.lblStep.Text)
+                   Assert.Equal("留学", b.txtEvent.Text)
                End Sub)
     End Sub
 End Class
