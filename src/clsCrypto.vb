@@ -96,12 +96,15 @@ Public Class clsCrypto
         Dim intBytes As Integer = 0
 
         For i As Integer = 0 To pSource.Length - 1
-            byteWork = Encoding.UTF8.GetBytes(pSource.Substring(i, 1))
+            ' A surrogate pair is one character and is taken whole.
+            Dim intChars As Integer = IIf(Char.IsSurrogatePair(pSource, i), 2, 1)
+            byteWork = Encoding.UTF8.GetBytes(pSource.Substring(i, intChars))
             If intBytes + byteWork.Length > pLength Then
                 Exit For
             End If
             intBytes += byteWork.Length
             byteResult.AddRange(byteWork)
+            i += intChars - 1
         Next
 
         '切り出されたバイト列を変換

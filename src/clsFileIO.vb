@@ -103,23 +103,22 @@ Public Class clsFileIO
 
                 .ParseFileName(pFileName)
 
-                Dim srFile As New StreamReader(.FileName())
+                Using srFile As New StreamReader(.FileName())
 
-                strLine = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
-                strGarbage = strLine.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
-                .Memo = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
+                    strLine = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
+                    strGarbage = strLine.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
+                    .Memo = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
 
-                .PresonKeys.Clear()
+                    .PresonKeys.Clear()
 
-                While srFile.EndOfStream = False
-                    strWork = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
-                    strParts = strWork.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
-                    .PresonKeys.Add(strParts(0))
-                    .AddPersonName(strParts(1))
-                End While
+                    While srFile.EndOfStream = False
+                        strWork = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
+                        strParts = strWork.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
+                        .PresonKeys.Add(strParts(0))
+                        .AddPersonName(strParts(1))
+                    End While
 
-                srFile.Close()
-                srFile.Dispose()
+                End Using
 
                 .Name = strGarbage(0)
                 .AllSync = IIf(strGarbage(1) = "1", True, False)
@@ -142,12 +141,13 @@ Public Class clsFileIO
         Try
 
             Dim strLine(2) As String
+            Dim strOld As String = ""
 
             With pGroup
 
                 If Not pNew Then
                     'キーを更新してから保存しないとだめ
-                    DeleteData(.FileName(True))
+                    strOld = .FileName(True)
                     .UpdateKey()
                 End If
 
@@ -163,17 +163,20 @@ Public Class clsFileIO
                 strLine(1) = IIf(.AllSync, "1", "0").ToString
                 strLine(2) = .UpdateDate.ToString()
 
-                Dim swFile As New StreamWriter(.FileName(), False)
+                ' Written beside the old file first, which goes only once the new one is complete.
+                Using swFile As New StreamWriter(.FileName() & ".new", False)
 
-                swFile.WriteLine(cCrypto.EncryptString(String.Join("~", strLine), Rijindeal(.Common)))
-                swFile.WriteLine(cCrypto.EncryptString(.Memo, Rijindeal(.Common)))
+                    swFile.WriteLine(cCrypto.EncryptString(String.Join("~", strLine), Rijindeal(.Common)))
+                    swFile.WriteLine(cCrypto.EncryptString(.Memo, Rijindeal(.Common)))
 
-                For intsvc As Integer = 0 To .PresonKeys.Count - 1
-                    swFile.WriteLine(cCrypto.EncryptString(.PresonKeys(intsvc) & "~" & .PersonNames(intsvc), Rijindeal(.Common)))
-                Next
+                    For intsvc As Integer = 0 To .PresonKeys.Count - 1
+                        swFile.WriteLine(cCrypto.EncryptString(.PresonKeys(intsvc) & "~" & .PersonNames(intsvc), Rijindeal(.Common)))
+                    Next
 
-                swFile.Close()
-                swFile.Dispose()
+                End Using
+
+                If Not pNew AndAlso Not DeleteData(strOld) Then Throw New IOException(strOld)
+                File.Move(.FileName() & ".new", .FileName())
 
             End With
 
@@ -208,31 +211,30 @@ Public Class clsFileIO
 
                 .ParseFileName(pFileName)
 
-                Dim srFile As New StreamReader(.FileName())
+                Using srFile As New StreamReader(.FileName())
 
-                strLine = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
-                strGarbage = strLine.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
+                    strLine = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
+                    strGarbage = strLine.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
 
-                If bAll Then
+                    If bAll Then
 
-                    .Memo = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
+                        .Memo = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
 
-                    .Events.Clear()
+                        .Events.Clear()
 
-                    While srFile.EndOfStream = False
-                        strWork = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
-                        strParts = strWork.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
+                        While srFile.EndOfStream = False
+                            strWork = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
+                            strParts = strWork.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
 
-                        Event1 = New clsEvents(CInt(strParts(0)))
-                        Event1.Events = strParts(1)
-                        .Events.Add(Event1)
+                            Event1 = New clsEvents(CInt(strParts(0)))
+                            Event1.Events = strParts(1)
+                            .Events.Add(Event1)
 
-                    End While
+                        End While
 
-                End If
+                    End If
 
-                srFile.Close()
-                srFile.Dispose()
+                End Using
 
                 .Name = strGarbage(0)
                 .Kana = strGarbage(1)
@@ -258,11 +260,12 @@ Public Class clsFileIO
         Try
 
             Dim strLine(5) As String
+            Dim strOld As String = ""
 
             With pPerson
 
                 If Not pNew Then
-                    DeleteData(.FileName(True))
+                    strOld = .FileName(True)
                 End If
 
                 .SetFileIO(Me)
@@ -280,17 +283,20 @@ Public Class clsFileIO
                 strLine(4) = IIf(.ShowInside, "1", "0").ToString
                 strLine(5) = .UpdateDate.ToString()
 
-                Dim swFile As New StreamWriter(.FileName(), False)
+                ' Written beside the old file first, which goes only once the new one is complete.
+                Using swFile As New StreamWriter(.FileName() & ".new", False)
 
-                swFile.WriteLine(cCrypto.EncryptString(String.Join("~", strLine), Rijindeal(.Common)))
-                swFile.WriteLine(cCrypto.EncryptString(.Memo, Rijindeal(.Common)))
+                    swFile.WriteLine(cCrypto.EncryptString(String.Join("~", strLine), Rijindeal(.Common)))
+                    swFile.WriteLine(cCrypto.EncryptString(.Memo, Rijindeal(.Common)))
 
-                For intsvc As Integer = 0 To .Events.Count - 1
-                    swFile.WriteLine(cCrypto.EncryptString(.Events(intsvc).Year.ToString() & "~" & .Events(intsvc).Events, Rijindeal(.Common)))
-                Next
+                    For intsvc As Integer = 0 To .Events.Count - 1
+                        swFile.WriteLine(cCrypto.EncryptString(.Events(intsvc).Year.ToString() & "~" & .Events(intsvc).Events, Rijindeal(.Common)))
+                    Next
 
-                swFile.Close()
-                swFile.Dispose()
+                End Using
+
+                If Not pNew AndAlso Not DeleteData(strOld) Then Throw New IOException(strOld)
+                File.Move(.FileName() & ".new", .FileName())
 
             End With
 

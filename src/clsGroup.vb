@@ -50,7 +50,7 @@ Public Class clsGroup
 
     Public Readonly Property PersonNames(ByVal pIdx As Integer) As String
         Get
-            If pIdx >= 0 And pIdx < strPersonKeys.Count Then
+            If pIdx >= 0 And pIdx < strPersonNames.Count Then
                 Return strPersonNames.Item(pIdx)
             Else
                 Return ""

@@ -98,8 +98,8 @@ Public Class frmSelect
     End Sub
 
     ''' <summary>
-    ''' Members get the group's status, an empty file name and intNo from 0. PersonNames must have
-    ''' at least as many entries as PresonKeys.
+    ''' Members get the group's status, an empty file name and intNo from 0. A member missing from
+    ''' PersonNames lists with an empty name.
     ''' </summary>
     Private Sub lbxGroup_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles lbxGroup.SelectedIndexChanged
         Dim pItem As clsItem

@@ -51,6 +51,8 @@ Public Class FileRuleTests
         Assert.False(g.PersonLinked(1))
         Assert.True(g.PersonShow(1))
         Assert.Equal("", g.PersonKey(2))
+        ' Members whose names were not added read as no name.
+        Assert.Equal("", g.PersonNames(0))
     End Sub
 
     <Fact>

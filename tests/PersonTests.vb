@@ -72,6 +72,15 @@ Public Class PersonTests
                    Assert.EndsWith("山田次郎.psn", pub(0))
                    Assert.True(New clsFileIO().ReadPersonData(Path.GetFileName(pub(0))).Common)
                    Assert.Equal(2, Directory.GetFiles(dir, "*.psn").Length)
+
+                   ' A name the file system refuses fails the save and keeps the saved record.
+                   b.txtName.Text = "山田/次郎"
+                   Ui.Raise(b.txtName, "OnValidated", EventArgs.Empty)
+                   Ui.Seen.Clear()
+                   SaveBoard(b, "じろう", True, True)
+                   Assert.Equal("SavePersonData", Ui.Seen(0))
+                   Assert.Equal(pub, Directory.GetFiles(dir, "CMN*.psn"))
+                   Assert.Equal("山田次郎", New clsFileIO().ReadPersonData(Path.GetFileName(pub(0))).Name)
                End Sub)
     End Sub
 
