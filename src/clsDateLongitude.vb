@@ -330,11 +330,11 @@ Public Class clsDateLongitude
         dblNext = ConvertDateToDouble(DateAdd(DateInterval.Day, 1, pDate), 0)
 
         ' Rounded to 0.001°, which decides the index near a boundary: 14.9996° becomes 15.000 and
-        ' falls in term 1.
-        dblSunLongitude = Floor(SunLong(dblDate) * 1000 + 0.5) / 1000
-        dblSunLongitudeNext = Floor(SunLong(dblNext) * 1000 + 0.5) / 1000
-        dblMoonLongitude = Floor(MoonLong(dblDate) * 1000 + 0.5) / 1000
-        dblMoonLongitudeNext = Floor(MoonLong(dblNext) * 1000 + 0.5) / 1000
+        ' falls in term 1, and 359.9996° becomes 0.000.
+        dblSunLongitude = (Floor(SunLong(dblDate) * 1000 + 0.5) / 1000) Mod 360
+        dblSunLongitudeNext = (Floor(SunLong(dblNext) * 1000 + 0.5) / 1000) Mod 360
+        dblMoonLongitude = (Floor(MoonLong(dblDate) * 1000 + 0.5) / 1000) Mod 360
+        dblMoonLongitudeNext = (Floor(MoonLong(dblNext) * 1000 + 0.5) / 1000) Mod 360
     End Sub
 
     '2000/01/01.5から指定日までの経過日数を計算する
@@ -833,7 +833,9 @@ Public Class clsDateLongitude
             ' clock as the input date.
             MTS = TS9 - dt + JD20000101
 
-            ' The day fraction is rounded to whole minutes, then split into hours and minutes.
+            ' The time is rounded to whole minutes, so 23:59:45 becomes 0:00 of the next day,
+            ' then the day fraction is split into hours and minutes.
+            MTS = Floor(MTS * 1440 + 0.5) / 1440
             HH = CInt(Floor((MTS - Floor(MTS)) * 1440 + 0.5))
             NN = HH Mod 60
             HH = CInt(Floor((HH - NN) / 60 + 0.0001))

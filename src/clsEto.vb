@@ -302,7 +302,8 @@ Public Class clsEto
         Dim intPlusKan As Integer
         Dim intPlusYear As Integer
 
-        If IsNothing(cKyusei) Then
+        ' A nine-star object of another date, from an earlier Calc, is not reused.
+        If IsNothing(cKyusei) OrElse cKyusei.TargetDate <> dtDate Then
             cKyusei = New clsKyusei
         End If
 

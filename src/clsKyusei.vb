@@ -130,7 +130,7 @@ Public Class clsKyusei
     End Property
     Public ReadOnly Property StarDay() As String
         Get
-            If (bSet) Then
+            If (bSet) AndAlso intStarDay > 0 Then
                 Return NS_STAR(intStarDay - 1)
             Else
                 Return "？"
@@ -187,7 +187,7 @@ Public Class clsKyusei
         ' its 13th month; +8 for month 1 equals +5 for month 13 modulo 9. Example: year 2000 month
         ' 2 gives 9 - (24007 Mod 9) = 5.
         intStarMonth = 9 - ((intYear * 12 + intMonth + CInt(IIf(intMonth = 1, 8, 5))) Mod 9)
-        ' Without SetDayKyusei the day star stays 0.
+        ' Without SetDayKyusei the day star stays 0, and StarDay shows "？".
         If (IsNothing(cDayKyusei)) Then
             intStarDay = 0
         Else

@@ -24,6 +24,8 @@ Public Class CalcTests
         Assert.Equal("七赤金星", evening.Kyusei.StarYear)
         Assert.Equal("立春", evening.Sekki)
         Assert.Equal("315.081", evening.SunLongitude.ToString("##0.000"))
+        ' The 2024 equinox fell within 12:05, whose longitude rounds up to 360.000, read as 0.
+        Assert.Equal("春分", Calc(#3/20/2024 12:05:00 PM#, True, False).Sekki)
     End Sub
 
     <Fact>
@@ -38,6 +40,20 @@ Public Class CalcTests
         Assert.Equal("一白水星", d.Kyusei.StarDay)
         Assert.Equal("壬午", d.Eto.EtoDay)
         Assert.Equal("20.9", d.MoonAge.ToString("#0.0"))
+        ' The first quarter fell in the last half minute of 17 October 1999, so 18 October is day 8.
+        Assert.Equal(10, Calc(#10/20/1999#).MoonAgeQuarter)
+
+        ' On their own, the nine stars have no day star without a day table, and the eto of a
+        ' second date is worked out for that date.
+        Dim k As New clsKyusei With {.TargetDate = #5/1/1980#}
+        k.Calc()
+        Assert.Equal("？", k.StarDay)
+        Dim e As New clsEto With {.TargetDate = #5/1/1980#}
+        e.Calc()
+        e.TargetDate = #2/3/2021#
+        e.Calc()
+        Assert.Equal("庚子", e.EtoYear)
+        Assert.Equal("壬午", e.EtoDay)
     End Sub
 
     <Fact>
