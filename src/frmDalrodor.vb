@@ -97,6 +97,7 @@ Public Class frmDalrodor
     Private Sub btnKoyomi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKoyomi.Click
         Dim toKoyomi As New frmKoyomi
         toKoyomi.ShowDialog()
+        toKoyomi.Dispose()
     End Sub
 
     Private Sub btnSync_Click(sender As Object, e As EventArgs) Handles btnSync.Click
@@ -327,7 +328,7 @@ Public Class frmDalrodor
         SetSyncText()
 
         btnShow.Enabled = (intMax > 1)
-        If btnShow.Enabled = False Then bAllShow = True
+        If btnShow.Enabled = False And Not bAllShow Then bAllShow = True : SetShow()
         SetShowText()
 
         btnRemove.Enabled = (intMax > 1)
@@ -477,7 +478,9 @@ Public Class frmDalrodor
             End If
 
             ' The timestamp is drawn at the page origin, inside the top margin.
-            e.Graphics.DrawString(Now.ToString("yyyy年MM月dd日 (dddd) tt hh時mm分ss秒"), New Font("MS UI Gothic", 11), Brushes.Black, New Point(0, 0))
+            Using fnStamp As New Font("MS UI Gothic", 11)
+                e.Graphics.DrawString(Now.ToString("yyyy年MM月dd日 (dddd) tt hh時mm分ss秒"), fnStamp, Brushes.Black, New Point(0, 0))
+            End Using
 
             e.Graphics.DrawImage(PrintImage, sngMargin, sngMargin, .Width * sngZoom, .Height * sngZoom)
 
@@ -489,6 +492,7 @@ Public Class frmDalrodor
         Dim toGraphics As Graphics = Me.CreateGraphics
 
         With Me.Size
+            If Not IsNothing(PrintImage) Then PrintImage.Dispose()
             PrintImage = New System.Drawing.Bitmap(.Width, .Height, toGraphics)
         End With
         Dim toMemGraphics As Graphics = Graphics.FromImage(PrintImage)
@@ -496,6 +500,8 @@ Public Class frmDalrodor
         ' This copies the screen pixels under the form's whole window, frame included, so anything
         ' lying on top of the form is captured too.
         toMemGraphics.CopyFromScreen(Me.Location.X, Me.Location.Y, 0, 0, Me.Size)
+        toMemGraphics.Dispose()
+        toGraphics.Dispose()
     End Sub
 
     Private Sub btnSettings_Click(sender As Object, e As EventArgs) Handles btnSettings.Click
@@ -507,6 +513,7 @@ Public Class frmDalrodor
                 uctTmp.SetAttributes()
             Next
         End If
+        toSetting.Dispose()
     End Sub
 
     Private Sub SetDispSize()

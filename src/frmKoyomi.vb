@@ -37,10 +37,10 @@ Public Class frmKoyomi
         SetDispSize()
 
         If Not bSet Then
+            grdDayInfo.RowCount = 31
             tbrYear.Value = Now.Year
             cmbMonth.Text = Now.Month.ToString("00")
             cmbType.SelectedIndex = 0
-            grdDayInfo.RowCount = 31
         End If
 
     End Sub

@@ -247,18 +247,20 @@ Public Class frmSelect
 
     Private Sub SetGroupList()
         Dim pItems As List(Of clsItem)
+        Dim pCategory As clsCategory = CType(cmbCategory.SelectedItem, clsCategory)
 
-        pItems = PickItems(cItemsGroup, chkGCmn.Checked, chkGPrv.Checked, CType(cmbCategory.SelectedItem, clsCategory).intNo)
+        ' A chosen category is public or private, so groups of the other kind are left out.
+        pItems = PickItems(cItemsGroup, chkGCmn.Checked And pCategory.strType <> "PRV", chkGPrv.Checked And pCategory.strType <> "CMN", pCategory.intNo)
         lbxGroup.Items.Clear()
         lbxGroup.Items.AddRange(pItems.ToArray)
+        SortGroup()
     End Sub
 
     Private Sub SortGroup()
         Dim pSorter As New clsItemSorter
 
         pSorter.eSort = clsItemSorter.enmSort.File
-        ' The adapter sorts the ListBox items in place. Any later SetGroupList refills them in
-        ' load order, unsorted.
+        ' The adapter sorts the ListBox items in place, after each SetGroupList refill.
         ArrayList.Adapter(lbxGroup.Items).Sort(pSorter)
     End Sub
 
@@ -272,6 +274,7 @@ Public Class frmSelect
         pItems = PickItems(cItemsPerson, pCmn, pPrv)
         lbxPerson.Items.Clear()
         lbxPerson.Items.AddRange(pItems.ToArray)
+        SortPerson()
     End Sub
 
     Private Sub SortPerson()

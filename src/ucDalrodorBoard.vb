@@ -493,6 +493,7 @@ Public Class ucDalrodorBoard
         Dim frm As New frmKoyomi
         frm.SetDate(dtBirth.Value, cmbType.SelectedIndex <> 0)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnEventsSwitch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEventsSwitch.Click
@@ -694,11 +695,12 @@ Public Class ucDalrodorBoard
             bRemove = (lstYear.SelectedIndex = intIdx)
             With lstYear
                 ' The list item is replaced by cEvent itself rather than edited in place.
-                ' PutDataFromBoard reads notes from lstYear, so lstYear, not cEvents, holds the
-                ' text that gets saved.
+                ' PutDataFromBoard reads notes from lstYear, and cEvents takes the same note by
+                ' its year, so a new calculation lists it too.
                 .Items.Remove(.Items(intIdx))
                 .Items.Insert(intIdx, cEvent)
             End With
+            cEvents(cEvents.FindIndex(Function(pEv) pEv.Year = cEvent.Year)) = cEvent
 
             '保存情報の更新
             bSaved = False
@@ -738,10 +740,18 @@ Public Class ucDalrodorBoard
         pnlGrpZoom.Enabled = True
 
         SetWavePoint()
+        ' The year-cycle background holds the birth-year row, so a calculation builds it again.
+        If Not IsNothing(imgCycle_Base) Then
+            imgCycle_Base.Dispose()
+            imgCycle_Base = Nothing
+        End If
         InitGraph()
 
         '計算が完了した場合、年度イベント一覧をClearし作り直す
         txtEvent.Clear()
+        ' The note selected before is let go, so the first selection in the new list does not
+        ' auto-save the cleared text over it.
+        cEvent = Nothing
         lstYear.Items.Clear()
 
         ' Notes already present, whether loaded or from an earlier calculation, are kept. Empty
@@ -1493,7 +1503,7 @@ Public Class ucDalrodorBoard
         Dim intTop As Integer
 
         ' The background holds the bars, half-ellipse outline, axis numbers and birth-year row. It
-        ' is built once and reused, and SetZoom is the only place that disposes it.
+        ' is reused until a calculation or SetZoom disposes it.
         If IsNothing(imgCycle_Base) Then
             Dim imgCycleWave As Image
             Dim imgCycle_Black As Image

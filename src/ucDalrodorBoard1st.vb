@@ -154,6 +154,7 @@ Public Class ucDalrodorBoard1st
         Dim kForm As New frmKoyomi
         kForm.SetDate(dtBirth.Value, cmbType.SelectedIndex = 1)
         kForm.ShowDialog()
+        kForm.Dispose()
     End Sub
 
     Private Sub btnUp_Click(sender As Object, e As EventArgs) Handles btnUp.Click

@@ -26,6 +26,14 @@ Public Class BoardTests
                    b.btnUnlock.PerformClick()
                    Assert.True(b.dtBirth.Enabled)
                    Assert.False(b.btnLoad.Enabled)
+
+                   ' Another birthday's year cycle is drawn as on a new panel, with its own birth-year row.
+                   Ui.Calc(b, #1/1/1990#)
+                   main.btnAddPanel.PerformClick()
+                   Dim c As ucDalrodorBoard = main.flpMain.Controls(1)
+                   Ui.Calc(c, #1/1/1990#)
+                   Dim x As Drawing.Bitmap = b.picYear.Image, y As Drawing.Bitmap = c.picYear.Image
+                   Assert.True(Enumerable.Range(0, x.Width * x.Height).All(Function(p) x.GetPixel(p Mod x.Width, p \ x.Width) = y.GetPixel(p Mod x.Width, p \ x.Width)))
                End Sub)
     End Sub
 
@@ -129,6 +137,11 @@ Public Class NoteTests
                    b.lstYear.SelectedIndex = 30
                    Assert.Equal("2010年", b.lblStep.Text)
                    Assert.Equal("留学", b.txtEvent.Text)
+                   ' A new calculation lists the notes as edited.
+                   b.btnUnlock.PerformClick()
+                   b.btnCalc.PerformClick()
+                   Assert.Equal("2000 *", b.lstYear.Items(20).ToString())
+                   Assert.Equal("2010 *", b.lstYear.Items(30).ToString())
                End Sub)
     End Sub
 End Class

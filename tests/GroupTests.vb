@@ -100,6 +100,9 @@ Public Class GroupTests
                                  seen.Add(s.cmbCategory.Items.Count & ":" & list(s.lbxGroup))
                                  s.cmbCategory.SelectedIndex = 1
                                  seen.Add(list(s.lbxGroup))
+                                 ' The public category with the private one's number lists no private group.
+                                 s.cmbCategory.SelectedIndex = 12
+                                 seen.Add(list(s.lbxGroup))
                                  s.cmbCategory.SelectedIndex = 2
                                  seen.Add(list(s.lbxGroup))
                                  s.lbxGroup.SelectedIndex = 0
@@ -107,7 +110,7 @@ Public Class GroupTests
                                  s.btnSelect.PerformClick()
                              End Sub)
                    main.btnLoad.PerformClick()
-                   Assert.Equal({"21:家族", "", "家族", "父,母"}, seen)
+                   Assert.Equal({"21:家族", "", "", "家族", "父,母"}, seen)
                    Assert.Equal("家族", main.txtName.Text)
                    Dim boards = main.flpMain.Controls.OfType(Of ucDalrodorBoard).ToList()
                    Assert.Equal({"父", "母"}, boards.Select(Function(b) b.PersonName))

@@ -122,11 +122,14 @@ Public Class PersonTests
                                  s.chkPCmn.Checked = True
                                  s.rdoPKana.Checked = True
                                  lists.Add(list())
+                                 s.chkPPrv.Checked = False
+                                 s.chkPPrv.Checked = True
+                                 lists.Add(list())
                                  s.lbxPerson.SelectedIndex = 1
                                  s.btnSelect.PerformClick()
                              End Sub)
                    c.btnLoad.PerformClick()
-                   Assert.Equal({"山田太郎,阿部一郎", "山田太郎", "阿部一郎,山田太郎"}, lists)
+                   Assert.Equal({"山田太郎,阿部一郎", "山田太郎", "阿部一郎,山田太郎", "阿部一郎,山田太郎"}, lists)
                    Assert.Equal("山田太郎", c.PersonName)
                    Assert.Equal(#5/1/1980#, c.BirthDay)
                    Assert.Equal("二黒土星", c.lblDStarYaer.Text)
