@@ -175,11 +175,10 @@ Public Class frmSelect
     Private Sub LoadGroup()
         cItemsGroup.Clear()
         cItemsGroup = LoadFile(".tgp")
-        ' Sorting only when items exist keeps the placeholder string away from the comparer, which
-        ' casts every entry to clsItem.
+        ' SetGroupList, which sorts, runs only when items exist, so the placeholder string stays
+        ' away from the comparer, which casts every entry to clsItem.
         If cItemsGroup.Count > 0 Then
             SetGroupList()
-            SortGroup()
         Else
             lbxGroup.Items.Add("ファイルがありません")
         End If
@@ -190,7 +189,6 @@ Public Class frmSelect
         cItemsPerson = LoadFile(".psn")
         If cItemsPerson.Count > 0 Then
             SetPersonList()
-            SortPerson()
         Else
             lbxPerson.Items.Add("ファイルがありません")
         End If
