@@ -24,14 +24,14 @@ Public Class clsCrypto
 
     End Sub
 
-    Public Function EncryptString(ByVal sourceString As String, ByRef pRijindeal As RijndaelManaged, Optional bHex As Boolean = False) As String
+    Public Function EncryptString(ByVal sourceString As String, ByRef pRijndael As RijndaelManaged, Optional bHex As Boolean = False) As String
 
         Dim strEncrypted As String
 
         'UnicodeStringを変換
         Dim byteString = Encoding.UTF8.GetBytes(sourceString)
 
-        Dim encryptor As ICryptoTransform = pRijindeal.CreateEncryptor()
+        Dim encryptor As ICryptoTransform = pRijndael.CreateEncryptor()
         Dim encrypted As Byte() = encryptor.TransformFinalBlock(byteString, 0, byteString.Length)
         encryptor.Dispose()
 
@@ -48,7 +48,7 @@ Public Class clsCrypto
 
     End Function
 
-    Public Function DecryptString(ByVal sourceString As String, ByRef pRijindeal As RijndaelManaged, Optional bHex As Boolean = False) As String
+    Public Function DecryptString(ByVal sourceString As String, ByRef pRijndael As RijndaelManaged, Optional bHex As Boolean = False) As String
 
         Try
 
@@ -67,7 +67,7 @@ Public Class clsCrypto
             End If
 
             '復号化
-            Dim decryptor As ICryptoTransform = pRijindeal.CreateDecryptor()
+            Dim decryptor As ICryptoTransform = pRijndael.CreateDecryptor()
             Dim decrypted As Byte() = decryptor.TransformFinalBlock(encrypted, 0, encrypted.Length)
             decryptor.Dispose()
 

@@ -46,7 +46,7 @@ Public Class clsFileIO
         End Get
     End Property
 
-    Public ReadOnly Property Rijindeal(pCommon As Boolean) As RijndaelManaged
+    Public ReadOnly Property Rijndael(pCommon As Boolean) As RijndaelManaged
         Get
             If pCommon Then
                 Return (rjdCommon)
@@ -105,14 +105,14 @@ Public Class clsFileIO
 
                 Using srFile As New StreamReader(.FileName())
 
-                    strLine = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
+                    strLine = cCrypto.DecryptString(srFile.ReadLine, Rijndael(.Common))
                     strGarbage = strLine.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
-                    .Memo = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
+                    .Memo = cCrypto.DecryptString(srFile.ReadLine, Rijndael(.Common))
 
                     .PresonKeys.Clear()
 
                     While srFile.EndOfStream = False
-                        strWork = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
+                        strWork = cCrypto.DecryptString(srFile.ReadLine, Rijndael(.Common))
                         strParts = strWork.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
                         .PresonKeys.Add(strParts(0))
                         .AddPersonName(strParts(1))
@@ -166,11 +166,11 @@ Public Class clsFileIO
                 ' Written beside the old file first, which goes only once the new one is complete.
                 Using swFile As New StreamWriter(.FileName() & ".new", False)
 
-                    swFile.WriteLine(cCrypto.EncryptString(String.Join("~", strLine), Rijindeal(.Common)))
-                    swFile.WriteLine(cCrypto.EncryptString(.Memo, Rijindeal(.Common)))
+                    swFile.WriteLine(cCrypto.EncryptString(String.Join("~", strLine), Rijndael(.Common)))
+                    swFile.WriteLine(cCrypto.EncryptString(.Memo, Rijndael(.Common)))
 
                     For intsvc As Integer = 0 To .PresonKeys.Count - 1
-                        swFile.WriteLine(cCrypto.EncryptString(.PresonKeys(intsvc) & "~" & .PersonNames(intsvc), Rijindeal(.Common)))
+                        swFile.WriteLine(cCrypto.EncryptString(.PresonKeys(intsvc) & "~" & .PersonNames(intsvc), Rijndael(.Common)))
                     Next
 
                 End Using
@@ -213,17 +213,17 @@ Public Class clsFileIO
 
                 Using srFile As New StreamReader(.FileName())
 
-                    strLine = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
+                    strLine = cCrypto.DecryptString(srFile.ReadLine, Rijndael(.Common))
                     strGarbage = strLine.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
 
                     If bAll Then
 
-                        .Memo = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
+                        .Memo = cCrypto.DecryptString(srFile.ReadLine, Rijndael(.Common))
 
                         .Events.Clear()
 
                         While srFile.EndOfStream = False
-                            strWork = cCrypto.DecryptString(srFile.ReadLine, Rijindeal(.Common))
+                            strWork = cCrypto.DecryptString(srFile.ReadLine, Rijndael(.Common))
                             strParts = strWork.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
 
                             Event1 = New clsEvents(CInt(strParts(0)))
@@ -286,11 +286,11 @@ Public Class clsFileIO
                 ' Written beside the old file first, which goes only once the new one is complete.
                 Using swFile As New StreamWriter(.FileName() & ".new", False)
 
-                    swFile.WriteLine(cCrypto.EncryptString(String.Join("~", strLine), Rijindeal(.Common)))
-                    swFile.WriteLine(cCrypto.EncryptString(.Memo, Rijindeal(.Common)))
+                    swFile.WriteLine(cCrypto.EncryptString(String.Join("~", strLine), Rijndael(.Common)))
+                    swFile.WriteLine(cCrypto.EncryptString(.Memo, Rijndael(.Common)))
 
                     For intsvc As Integer = 0 To .Events.Count - 1
-                        swFile.WriteLine(cCrypto.EncryptString(.Events(intsvc).Year.ToString() & "~" & .Events(intsvc).Events, Rijindeal(.Common)))
+                        swFile.WriteLine(cCrypto.EncryptString(.Events(intsvc).Year.ToString() & "~" & .Events(intsvc).Events, Rijndael(.Common)))
                     Next
 
                 End Using
