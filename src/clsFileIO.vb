@@ -109,12 +109,12 @@ Public Class clsFileIO
                     strGarbage = strLine.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
                     .Memo = cCrypto.DecryptString(srFile.ReadLine, Rijndael(.Common))
 
-                    .PresonKeys.Clear()
+                    .PersonKeys.Clear()
 
                     While srFile.EndOfStream = False
                         strWork = cCrypto.DecryptString(srFile.ReadLine, Rijndael(.Common))
                         strParts = strWork.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
-                        .PresonKeys.Add(strParts(0))
+                        .PersonKeys.Add(strParts(0))
                         .AddPersonName(strParts(1))
                     End While
 
@@ -169,8 +169,8 @@ Public Class clsFileIO
                     swFile.WriteLine(cCrypto.EncryptString(String.Join("~", strLine), Rijndael(.Common)))
                     swFile.WriteLine(cCrypto.EncryptString(.Memo, Rijndael(.Common)))
 
-                    For intsvc As Integer = 0 To .PresonKeys.Count - 1
-                        swFile.WriteLine(cCrypto.EncryptString(.PresonKeys(intsvc) & "~" & .PersonNames(intsvc), Rijndael(.Common)))
+                    For intsvc As Integer = 0 To .PersonKeys.Count - 1
+                        swFile.WriteLine(cCrypto.EncryptString(.PersonKeys(intsvc) & "~" & .PersonNames(intsvc), Rijndael(.Common)))
                     Next
 
                 End Using

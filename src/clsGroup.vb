@@ -5,8 +5,8 @@ Public Class clsGroup
     Private intCategory As Integer 'Category
     Private bAllSync As Boolean 'All Sync
 
-    'PresonKeys
-    Private strPersonKeys As New List(Of String)   ' PresonKeys + Linked(T/F) + Show(T/F)
+    'PersonKeys
+    Private strPersonKeys As New List(Of String)   ' PersonKeys + Linked(T/F) + Show(T/F)
     Private strPersonNames As New List(Of String)
 
     ' [ PROPERTY   ] ------------------------------------------------------------------
@@ -28,7 +28,7 @@ Public Class clsGroup
         End Set
     End Property
 
-    Public Property PresonKeys() As List(Of String)
+    Public Property PersonKeys() As List(Of String)
         Get
             Return strPersonKeys
         End Get
@@ -133,11 +133,11 @@ Public Class clsGroup
         strKey &= intCategory.ToString("X2")
     End Sub
 
-    Public Sub AddPresonKey(ByVal pKey As String, ByVal pLinked As Boolean, ByVal pShow As Boolean)
+    Public Sub AddPersonKey(ByVal pKey As String, ByVal pLinked As Boolean, ByVal pShow As Boolean)
         strPersonKeys.Add(pKey & IIf(pLinked, "T", "F").ToString & IIf(pShow, "T", "F").ToString)
     End Sub
 
-    Public Sub RemovePersonkey(ByVal pIdx As Integer)
+    Public Sub RemovePersonKey(ByVal pIdx As Integer)
         If pIdx >= 0 And pIdx < strPersonKeys.Count Then
             strPersonKeys.RemoveAt(pIdx)
         End If
@@ -172,10 +172,10 @@ Public Class clsGroup
         tmp.strPath = strPath
 
         ' Person keys are copied into the clone's own list. Person names are not copied.
-        If Not IsNothing(PresonKeys) Then
-            If PresonKeys.Count > 0 Then
-                For Each itm As String In PresonKeys
-                    tmp.PresonKeys.Add(itm)
+        If Not IsNothing(PersonKeys) Then
+            If PersonKeys.Count > 0 Then
+                For Each itm As String In PersonKeys
+                    tmp.PersonKeys.Add(itm)
                 Next
             End If
         End If

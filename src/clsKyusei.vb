@@ -460,14 +460,14 @@ Public Class clsDayKyusei
             End If
         End If
 
-        Return GeValKyuseiByBase(intType, intDiff)
+        Return GetValKyuseiByBase(intType, intDiff)
     End Function
     ''' <summary>
     ''' Youton counts up from 1 and Inton counts down from 9; the extra types begin six steps on.
     ''' Example: a diff of 0 gives 1, 7, 9 and 3 in case order, and diff 10 with Youton gives 2. A
     ''' None type returns 0.
     ''' </summary>
-    Private Function GeValKyuseiByBase(ByVal pType As enmDayType, ByVal pAdd As Integer) As Integer
+    Private Function GetValKyuseiByBase(ByVal pType As enmDayType, ByVal pAdd As Integer) As Integer
         Dim intStar As Integer
         Select Case pType
             Case enmDayType.Youton

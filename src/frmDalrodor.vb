@@ -361,7 +361,7 @@ Public Class frmDalrodor
         With cGroupNew
             .Name = txtName.Text
             .AllSync = bAllSync
-            .PresonKeys.Clear()
+            .PersonKeys.Clear()
             For intLoop As Integer = 0 To flpMain.Controls.Count - 1
                 Dim uctTemp As ucDalrodorBoard = flpMain.Controls(intLoop)
                 Dim cPerson As clsPerson = uctTemp.PersonInfo
@@ -369,7 +369,7 @@ Public Class frmDalrodor
                     MsgBox("先に、個人情報を保存してください。", MsgBoxStyle.OkOnly, "グループ保存")
                     Exit Sub
                 End If
-                .AddPresonKey(cPerson.Key, uctTemp.Sync, uctTemp.ShowGraph)
+                .AddPersonKey(cPerson.Key, uctTemp.Sync, uctTemp.ShowGraph)
                 .AddPersonName(cPerson.Name)
             Next
         End With
@@ -420,7 +420,7 @@ Public Class frmDalrodor
 
             ' All panels were removed above, so numbering can restart without clashing names.
             intPanel = 0
-            For intLoop As Integer = 0 To .PresonKeys.Count - 1
+            For intLoop As Integer = 0 To .PersonKeys.Count - 1
                 Dim strPersonFile As String = cFileIO.GetFileName(.PersonKey(intLoop), True)
                 ' A person whose file is missing is reported and skipped, so the loaded group can
                 ' have fewer panels than it lists.

@@ -63,7 +63,7 @@ Public Class frmSaveGroup
                 chkGCmn.Enabled = False
             End If
 
-            For i As Integer = 0 To .PresonKeys.Count - 1
+            For i As Integer = 0 To .PersonKeys.Count - 1
                 clbMembersList.Items.Add(.PersonNames(i), True)
                 ' A member key starting with "PRV" locks the group private.
                 If .PersonKey(i).Substring(0, 3) = "PRV" Then
@@ -146,7 +146,7 @@ Public Class frmSaveGroup
             ' チェックが外されていたら削除
             For i As Integer = clbMembersList.Items.Count - 1 To 0 Step -1
                 If clbMembersList.GetItemChecked(i) = False Then
-                    .PresonKeys.Remove(.PresonKeys(i))
+                    .PersonKeys.Remove(.PersonKeys(i))
                     .RemovePersonName(.PersonNames(i))
                 End If
             Next

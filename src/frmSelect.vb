@@ -109,7 +109,7 @@ Public Class frmSelect
         If Not TypeOf lbxGroup.SelectedItem Is clsItem Then Exit Sub
         pItem = CType(lbxGroup.SelectedItem, clsItem)
         cItemsPerson.Clear()
-        For intCnt = 0 To pItem.cGroup.PresonKeys.Count - 1
+        For intCnt = 0 To pItem.cGroup.PersonKeys.Count - 1
             cItemsPerson.Add(New clsItem(intCnt, pItem.cGroup.PersonNames(intCnt), pItem.bCommon, ""))
         Next
         SetPersonList()

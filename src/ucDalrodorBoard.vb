@@ -788,7 +788,7 @@ Public Class ucDalrodorBoard
     Private Sub SetValues()
         With cDalrodor
 
-            lblDStarYaer.Text = .Kyusei.StarYear
+            lblDStarYear.Text = .Kyusei.StarYear
             lblDStarMonth.Text = .Kyusei.StarMonth
             lblDStarDay.Text = .Kyusei.StarDay
             lblDEtoYear.Text = .Eto.EtoYear & "(" & .Eto.ValYear.ToString & ")"

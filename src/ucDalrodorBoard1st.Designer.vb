@@ -32,7 +32,7 @@ Partial Class ucDalrodorBoard1st
         Me.lblWaveOuter = New System.Windows.Forms.Label()
         Me.lblBaseWavePoint = New System.Windows.Forms.Label()
         Me.lblDStarMonth = New System.Windows.Forms.Label()
-        Me.lblDStarYaer = New System.Windows.Forms.Label()
+        Me.lblDStarYear = New System.Windows.Forms.Label()
         Me.lblStarMonth = New System.Windows.Forms.Label()
         Me.lblStarYear = New System.Windows.Forms.Label()
         Me.lblKyusei = New System.Windows.Forms.Label()
@@ -192,15 +192,15 @@ Partial Class ucDalrodorBoard1st
         Me.lblDStarMonth.Text = "？"
         Me.lblDStarMonth.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'lblDStarYaer
+        'lblDStarYear
         '
-        Me.lblDStarYaer.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblDStarYaer.Location = New System.Drawing.Point(74, 137)
-        Me.lblDStarYaer.Name = "lblDStarYaer"
-        Me.lblDStarYaer.Size = New System.Drawing.Size(60, 20)
-        Me.lblDStarYaer.TabIndex = 13
-        Me.lblDStarYaer.Text = "？"
-        Me.lblDStarYaer.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.lblDStarYear.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.lblDStarYear.Location = New System.Drawing.Point(74, 137)
+        Me.lblDStarYear.Name = "lblDStarYear"
+        Me.lblDStarYear.Size = New System.Drawing.Size(60, 20)
+        Me.lblDStarYear.TabIndex = 13
+        Me.lblDStarYear.Text = "？"
+        Me.lblDStarYear.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'lblStarMonth
         '
@@ -712,7 +712,7 @@ Partial Class ucDalrodorBoard1st
         Me.Controls.Add(Me.lblEtoYear)
         Me.Controls.Add(Me.lblEto)
         Me.Controls.Add(Me.lblDStarMonth)
-        Me.Controls.Add(Me.lblDStarYaer)
+        Me.Controls.Add(Me.lblDStarYear)
         Me.Controls.Add(Me.lblStarMonth)
         Me.Controls.Add(Me.lblStarYear)
         Me.Controls.Add(Me.lblKyusei)
@@ -752,7 +752,7 @@ Partial Class ucDalrodorBoard1st
     Friend WithEvents lblWaveOuter As System.Windows.Forms.Label
     Friend WithEvents lblBaseWavePoint As System.Windows.Forms.Label
     Friend WithEvents lblDStarMonth As System.Windows.Forms.Label
-    Friend WithEvents lblDStarYaer As System.Windows.Forms.Label
+    Friend WithEvents lblDStarYear As System.Windows.Forms.Label
     Friend WithEvents lblStarMonth As System.Windows.Forms.Label
     Friend WithEvents lblStarYear As System.Windows.Forms.Label
     Friend WithEvents lblKyusei As System.Windows.Forms.Label

@@ -264,7 +264,7 @@ Public Class ucDalrodorBoard1st
 
     Private Sub SetValues()
         With cDalrodor
-            lblDStarYaer.Text = .Kyusei.StarYear
+            lblDStarYear.Text = .Kyusei.StarYear
             lblDStarMonth.Text = .Kyusei.StarMonth
             lblDEtoYear.Text = .Eto.EtoYear + "(" + .Eto.ValYear.ToString + ")"
             lblDEtoMonth.Text = .Eto.EtoMonth + "(" + .Eto.ValMonth.ToString + ")"

@@ -16,7 +16,7 @@ Public Class Board1stTests
 
                    b.dtBirth.Value = #5/1/1980#
                    b.btnCalc.PerformClick()
-                   Assert.Equal("二黒土星", b.lblDStarYaer.Text)
+                   Assert.Equal("二黒土星", b.lblDStarYear.Text)
                    Assert.Equal("甲戌(11)", b.lblDEtoDay.Text)
                    Assert.Equal("6 (申)", b.lblDWaveOuter.Text)
                    Assert.Equal("牡牛座", b.lblDZodiac.Text)

@@ -41,9 +41,9 @@ Public Class FileRuleTests
         g.UpdateKey()
         Assert.Equal("PRV0ACBF3664003", g.Key)
 
-        g.AddPresonKey("PRV0ACBF36640", True, False)
-        g.AddPresonKey("CMN0ACBF36641", False, True)
-        Assert.Equal("PRV0ACBF36640TF", g.PresonKeys(0))
+        g.AddPersonKey("PRV0ACBF36640", True, False)
+        g.AddPersonKey("CMN0ACBF36641", False, True)
+        Assert.Equal("PRV0ACBF36640TF", g.PersonKeys(0))
         Assert.Equal("PRV0ACBF36640", g.PersonKey(0))
         Assert.Equal("CMN0ACBF36641", g(1))
         Assert.True(g.PersonLinked(0))

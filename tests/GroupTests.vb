@@ -66,7 +66,7 @@ Public Class GroupTests
                    files = Directory.GetFiles(dir, "*.tgp")
                    Assert.Single(files)
                    grp = New clsFileIO().ReadGroupData(Path.GetFileName(files(0)))
-                   Assert.Equal(2, grp.PresonKeys.Count)
+                   Assert.Equal(2, grp.PersonKeys.Count)
                    Assert.Equal({"父", "子"}, {grp.PersonNames(0), grp.PersonNames(1)})
                    Assert.Equal("子", New clsFileIO().ReadPersonData(New clsFileIO().GetFileName(grp.PersonKey(1), True)).Name)
                End Sub)
@@ -114,7 +114,7 @@ Public Class GroupTests
                    Assert.Equal("家族", main.txtName.Text)
                    Dim boards = main.flpMain.Controls.OfType(Of ucDalrodorBoard).ToList()
                    Assert.Equal({"父", "母"}, boards.Select(Function(b) b.PersonName))
-                   Assert.True(boards.All(Function(b) b.Sync AndAlso b.lblDStarYaer.Text <> "？"))
+                   Assert.True(boards.All(Function(b) b.Sync AndAlso b.lblDStarYear.Text <> "？"))
                    Assert.Equal("連動解除", main.btnSync.Text)
                    Assert.False(main.btnSave.Enabled)
 

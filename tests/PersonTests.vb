@@ -132,7 +132,7 @@ Public Class PersonTests
                    Assert.Equal({"山田太郎,阿部一郎", "山田太郎", "阿部一郎,山田太郎", "阿部一郎,山田太郎"}, lists)
                    Assert.Equal("山田太郎", c.PersonName)
                    Assert.Equal(#5/1/1980#, c.BirthDay)
-                   Assert.Equal("二黒土星", c.lblDStarYaer.Text)
+                   Assert.Equal("二黒土星", c.lblDStarYear.Text)
                    Assert.Equal("2000 *", c.lstYear.Items(20).ToString())
                    Assert.False(c.lblSaveState.Visible)
                    Assert.Equal(c.WaveOuter, 6)
