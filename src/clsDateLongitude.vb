@@ -274,20 +274,20 @@ Public Class clsDateLongitude
     Private Sub GetSunZodiac()
         Dim intIndex As Integer
         ' Twelve 30° signs from 牡羊座 at 0°, with the same border rule as GetSekki.
-        Dim intSekkiNow As Integer = CInt(Floor(dblSunLongitude / 30))
-        Dim intSekkiNext As Integer = CInt(Floor(dblSunLongitudeNext / 30))
+        Dim intZodiacNow As Integer = CInt(Floor(dblSunLongitude / 30))
+        Dim intZodiacNext As Integer = CInt(Floor(dblSunLongitudeNext / 30))
 
         bSunZodiacBorder = False
 
         If IgnoreTime Then
-            If intSekkiNow = intSekkiNext Then
-                intIndex = intSekkiNow
+            If intZodiacNow = intZodiacNext Then
+                intIndex = intZodiacNow
             Else
-                intIndex = intSekkiNext
+                intIndex = intZodiacNext
                 bSunZodiacBorder = True
             End If
         Else
-            intIndex = intSekkiNow
+            intIndex = intZodiacNow
         End If
 
         strSunZodiac = Zodiac(intIndex)
@@ -299,20 +299,20 @@ Public Class clsDateLongitude
         Dim intIndex As Integer
         ' Same rule with the moon's longitude. The moon moves about 13° a day, so the border flag
         ' is set far more often.
-        Dim intSekkiNow As Integer = CInt(Floor(dblMoonLongitude / 30))
-        Dim intSekkiNext As Integer = CInt(Floor(dblMoonLongitudeNext / 30))
+        Dim intZodiacNow As Integer = CInt(Floor(dblMoonLongitude / 30))
+        Dim intZodiacNext As Integer = CInt(Floor(dblMoonLongitudeNext / 30))
 
         bMoonZodiacBorder = False
 
         If IgnoreTime Then
-            If intSekkiNow = intSekkiNext Then
-                intIndex = intSekkiNow
+            If intZodiacNow = intZodiacNext Then
+                intIndex = intZodiacNow
             Else
-                intIndex = intSekkiNext
+                intIndex = intZodiacNext
                 bMoonZodiacBorder = True
             End If
         Else
-            intIndex = intSekkiNow
+            intIndex = intZodiacNow
         End If
 
         strMoonZodiac = Zodiac(intIndex)
@@ -532,7 +532,7 @@ Public Class clsDateLongitude
 
     '月齢を求める
     Private Sub GetMoonAge(ByVal pDate As DateTime)
-        Dim dblDate, dblAge, dblDiffAngle, dblNextAngle, dblVernalEquinox As Double
+        Dim dblDate, dblAge, dblDiffAngle, dblNextAngle, dblPrevAngle As Double
         Dim dblDeltaAngle As Double
 
         ' With IgnoreTime the age is taken at noon (pShift 12). Otherwise the clock time of pDate
@@ -552,11 +552,11 @@ Public Class clsDateLongitude
         ' the daily gain of about 12.2°, keeps the guess short of it. Example: an elongation of
         ' 100° gives 7 - 1 = 6 days, while the conjunction lies about 8.2 days back.
         dblAge = Floor(dblDiffAngle / 13.5) - 1
-        dblVernalEquinox = 999 : dblDeltaAngle = 1
+        dblPrevAngle = 999 : dblDeltaAngle = 1
         ' Steps back while the elongation keeps falling. When it jumps up, the new moon has been
         ' passed and the value has wrapped to near 360°. The step is then undone and halved (1,
         ' 0.5, 0.25, 0.125). Once a step under 0.1 day overshoots, the loop exits with dblAge just
-        ' past the conjunction. dblVernalEquinox holds the previous sample; it starts at 999 so
+        ' past the conjunction. dblPrevAngle holds the previous sample; it starts at 999 so
         ' the first sample is always accepted.
         Do While True  '//収束計算
             dblNextAngle = MoonLong(dblDate - dblAge) - SunLong(dblDate - dblAge) '//更新
@@ -564,11 +564,11 @@ Public Class clsDateLongitude
                 dblNextAngle += 360
             End If
 
-            If dblNextAngle > dblVernalEquinox Then
+            If dblNextAngle > dblPrevAngle Then
                 If dblDeltaAngle < 0.1 Then Exit Do
                 dblAge -= dblDeltaAngle : dblDeltaAngle /= 2   '//2で割る
             Else
-                dblVernalEquinox = dblNextAngle
+                dblPrevAngle = dblNextAngle
             End If
             dblAge += dblDeltaAngle
         Loop
@@ -576,7 +576,7 @@ Public Class clsDateLongitude
         ' be found linearly. Example: step 0.0625, previous 0.3°, overshoot 359.6° becomes -0.4°,
         ' so the age falls by 0.0625 × 0.4 / 0.7 ≈ 0.036 day.
         dblNextAngle -= 360
-        dblAge += dblDeltaAngle * dblNextAngle / (dblVernalEquinox - dblNextAngle)
+        dblAge += dblDeltaAngle * dblNextAngle / (dblPrevAngle - dblNextAngle)
 
         dblMoonAge = dblAge
     End Sub
@@ -586,20 +586,20 @@ Public Class clsDateLongitude
         ' new moon as day 1: first quarter 8, full 16, last quarter 23, and 31 as the cap for the
         ' last span. A phase's own first day is the column-1 value of the row before it, or 1 for
         ' new moon.
-        Dim dtTarget(3, 1) As Integer
+        Dim intPhase(3, 1) As Integer
 
         '最初の日を1として求める
-        dtTarget(0, 0) = 0
-        dtTarget(0, 1) = 8
+        intPhase(0, 0) = 0
+        intPhase(0, 1) = 8
 
-        dtTarget(1, 0) = 90
-        dtTarget(1, 1) = 16
+        intPhase(1, 0) = 90
+        intPhase(1, 1) = 16
 
-        dtTarget(2, 0) = 180
-        dtTarget(2, 1) = 23
+        intPhase(2, 0) = 180
+        intPhase(2, 1) = 23
 
-        dtTarget(3, 0) = 270
-        dtTarget(3, 1) = 31
+        intPhase(3, 0) = 270
+        intPhase(3, 1) = 31
 
         Dim dtLastNew As DateTime = DateAdd(DateInterval.Day, -15, pDate)
         Dim intIndex2 As Integer
@@ -614,13 +614,13 @@ Public Class clsDateLongitude
         ' quarter (90°). Fifteen days back is about 183° of elongation, so the search starts
         ' 33°–123° before the earlier phase. The first hit of each angle after that start is
         ' therefore the wanted one.
-        If (pAngle >= 60 And pAngle < 150) = True Then
+        If pAngle >= 60 And pAngle < 150 Then
             intIndex2 = 0
             intIndex3 = 1
-        ElseIf (pAngle >= 150 And pAngle < 240) = True Then
+        ElseIf pAngle >= 150 And pAngle < 240 Then
             intIndex2 = 1
             intIndex3 = 2
-        ElseIf (pAngle >= 240 And pAngle < 330) = True Then
+        ElseIf pAngle >= 240 And pAngle < 330 Then
             intIndex2 = 2
             intIndex3 = 3
         Else
@@ -628,8 +628,8 @@ Public Class clsDateLongitude
             intIndex3 = 0
         End If
 
-        dtLast = LongMCmp("DIFF", dtLastNew, dtTarget(intIndex2, 0)).Date
-        dtNext = LongMCmp("DIFF", dtLastNew, dtTarget(intIndex3, 0)).Date
+        dtLast = LongMCmp("DIFF", dtLastNew, intPhase(intIndex2, 0)).Date
+        dtNext = LongMCmp("DIFF", dtLastNew, intPhase(intIndex3, 0)).Date
 
         If bIgnoreTime Then
             ' Keeps the date part of pDate + 12 h, so a time at or after noon counts as the next
@@ -643,11 +643,11 @@ Public Class clsDateLongitude
                                    FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1))
 
         ' The next phase falls on the target day, so that phase's first day number is returned.
-        If (intNextNum = 0) = True Then
-            If (intIndex3 = 0) = True Then
+        If intNextNum = 0 Then
+            If intIndex3 = 0 Then
                 intFinalNum = 1
             Else
-                intFinalNum = dtTarget(intIndex3 - 1, 1)
+                intFinalNum = intPhase(intIndex3 - 1, 1)
             End If
         Else
             Dim intIndexEarly As Integer
@@ -667,13 +667,13 @@ Public Class clsDateLongitude
             intFinalNum = intDiffDay + 1
 
             If intIndexEarly > 0 Then
-                intFinalNum += (dtTarget(intIndexEarly - 1, 1) - 1)
+                intFinalNum += (intPhase(intIndexEarly - 1, 1) - 1)
             End If
 
             ' Caps the count one below the following phase's number, e.g. 15 in the first-quarter
             ' span.
-            If intFinalNum >= dtTarget(intIndexEarly, 1) Then
-                intFinalNum = dtTarget(intIndexEarly, 1) - 1
+            If intFinalNum >= intPhase(intIndexEarly, 1) Then
+                intFinalNum = intPhase(intIndexEarly, 1) - 1
             End If
         End If
 

@@ -93,7 +93,7 @@ Public Class clsFileIO
             Dim strLine As String
 
             Dim strWork As String
-            Dim strGarbage() As String
+            Dim strHeader() As String
             Dim strParts() As String
 
             '別名ではSetしない方がいいっぽい
@@ -106,7 +106,7 @@ Public Class clsFileIO
                 Using srFile As New StreamReader(.FileName())
 
                     strLine = cCrypto.DecryptString(srFile.ReadLine, Rijndael(.Common))
-                    strGarbage = strLine.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
+                    strHeader = strLine.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
                     .Memo = cCrypto.DecryptString(srFile.ReadLine, Rijndael(.Common))
 
                     .PersonKeys.Clear()
@@ -120,9 +120,9 @@ Public Class clsFileIO
 
                 End Using
 
-                .Name = strGarbage(0)
-                .AllSync = IIf(strGarbage(1) = "1", True, False)
-                .UpdateDate = CDate(strGarbage(2))
+                .Name = strHeader(0)
+                .AllSync = IIf(strHeader(1) = "1", True, False)
+                .UpdateDate = CDate(strHeader(2))
 
             End With
 
@@ -169,8 +169,8 @@ Public Class clsFileIO
                     swFile.WriteLine(cCrypto.EncryptString(String.Join("~", strLine), Rijndael(.Common)))
                     swFile.WriteLine(cCrypto.EncryptString(.Memo, Rijndael(.Common)))
 
-                    For intsvc As Integer = 0 To .PersonKeys.Count - 1
-                        swFile.WriteLine(cCrypto.EncryptString(.PersonKeys(intsvc) & "~" & .PersonNames(intsvc), Rijndael(.Common)))
+                    For intIndex As Integer = 0 To .PersonKeys.Count - 1
+                        swFile.WriteLine(cCrypto.EncryptString(.PersonKeys(intIndex) & "~" & .PersonNames(intIndex), Rijndael(.Common)))
                     Next
 
                 End Using
@@ -199,10 +199,10 @@ Public Class clsFileIO
             Dim strLine As String
 
             Dim strWork As String
-            Dim strGarbage() As String
+            Dim strHeader() As String
             Dim strParts() As String
 
-            Dim Event1 As clsEvents
+            Dim cEvent As clsEvents
 
             '別名ではSetしない方がいいっぽい
             With cPsn
@@ -214,7 +214,7 @@ Public Class clsFileIO
                 Using srFile As New StreamReader(.FileName())
 
                     strLine = cCrypto.DecryptString(srFile.ReadLine, Rijndael(.Common))
-                    strGarbage = strLine.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
+                    strHeader = strLine.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
 
                     If bAll Then
 
@@ -226,9 +226,9 @@ Public Class clsFileIO
                             strWork = cCrypto.DecryptString(srFile.ReadLine, Rijndael(.Common))
                             strParts = strWork.Split(New String() {SEP_CHAR}, StringSplitOptions.None)
 
-                            Event1 = New clsEvents(CInt(strParts(0)))
-                            Event1.Events = strParts(1)
-                            .Events.Add(Event1)
+                            cEvent = New clsEvents(CInt(strParts(0)))
+                            cEvent.Events = strParts(1)
+                            .Events.Add(cEvent)
 
                         End While
 
@@ -236,12 +236,12 @@ Public Class clsFileIO
 
                 End Using
 
-                .Name = strGarbage(0)
-                .Kana = strGarbage(1)
-                .BirthDay = CDate(strGarbage(2))
-                .Type = CInt(strGarbage(3))
-                .ShowInside = IIf(strGarbage(4) = "1", True, False)
-                .UpdateDate = CDate(strGarbage(5))
+                .Name = strHeader(0)
+                .Kana = strHeader(1)
+                .BirthDay = CDate(strHeader(2))
+                .Type = CInt(strHeader(3))
+                .ShowInside = IIf(strHeader(4) = "1", True, False)
+                .UpdateDate = CDate(strHeader(5))
 
             End With
 
@@ -289,8 +289,8 @@ Public Class clsFileIO
                     swFile.WriteLine(cCrypto.EncryptString(String.Join("~", strLine), Rijndael(.Common)))
                     swFile.WriteLine(cCrypto.EncryptString(.Memo, Rijndael(.Common)))
 
-                    For intsvc As Integer = 0 To .Events.Count - 1
-                        swFile.WriteLine(cCrypto.EncryptString(.Events(intsvc).Year.ToString() & "~" & .Events(intsvc).Events, Rijndael(.Common)))
+                    For intIndex As Integer = 0 To .Events.Count - 1
+                        swFile.WriteLine(cCrypto.EncryptString(.Events(intIndex).Year.ToString() & "~" & .Events(intIndex).Events, Rijndael(.Common)))
                     Next
 
                 End Using

@@ -103,19 +103,19 @@ Public Class clsGroup
     '/ </summary>
     Public Overrides ReadOnly Property FileName(Optional ByVal pSearch As Boolean = False) As String
         Get
-            Dim strTmp1 As String = strKey
-            Dim strTmp2 As String = ""
+            Dim strKeyPart As String = strKey
+            Dim strNamePart As String = ""
             If bCommon Then
                 If pSearch Then
                     ' For a search, the two category digits are dropped and "*" is added, so the
                     ' pattern matches this key with any category and name.
-                    strTmp1 = Left(strTmp1, strTmp1.Length - 2)
-                    strTmp2 = "*"
+                    strKeyPart = Left(strKeyPart, strKeyPart.Length - 2)
+                    strNamePart = "*"
                 Else
-                    strTmp2 = strName
+                    strNamePart = strName
                 End If
             End If
-            Return System.IO.Path.Combine(strPath, strTmp1 & strTmp2 & ".tgp")
+            Return System.IO.Path.Combine(strPath, strKeyPart & strNamePart & ".tgp")
         End Get
     End Property
 
@@ -156,31 +156,31 @@ Public Class clsGroup
     End Sub
 
     Public Function Clone() As clsGroup
-        Dim tmp As New clsGroup
+        Dim pCopy As New clsGroup
 
-        tmp.bCommon = bCommon
-        tmp.strKind = strKind
-        tmp.strKey = strKey
-        tmp.strName = strName
-        tmp.intCategory = intCategory
-        tmp.bAllSync = bAllSync
+        pCopy.bCommon = bCommon
+        pCopy.strKind = strKind
+        pCopy.strKey = strKey
+        pCopy.strName = strName
+        pCopy.intCategory = intCategory
+        pCopy.bAllSync = bAllSync
 
-        tmp.dtUpdate = dtUpdate
-        tmp.strMemo = strMemo
-        tmp.cFileIO = cFileIO
+        pCopy.dtUpdate = dtUpdate
+        pCopy.strMemo = strMemo
+        pCopy.cFileIO = cFileIO
 
-        tmp.strPath = strPath
+        pCopy.strPath = strPath
 
         ' Person keys are copied into the clone's own list. Person names are not copied.
         If Not IsNothing(PersonKeys) Then
             If PersonKeys.Count > 0 Then
                 For Each itm As String In PersonKeys
-                    tmp.PersonKeys.Add(itm)
+                    pCopy.PersonKeys.Add(itm)
                 Next
             End If
         End If
 
-        Return tmp
+        Return pCopy
 
     End Function
 End Class

@@ -354,17 +354,17 @@ Public Class clsDayKyusei
     ''' 40 gives 21 days later.
     ''' </summary>
     Private Function GetStartDate(ByVal pBaseDate As stDayInfo, ByVal pType As enmDayType) As stDayInfo
-        Dim intBeforeDay As Integer = 0
-        Dim intAfterDay As Integer = pBaseDate.DayEto * -1
-        Dim intOldDay As Integer = 60 - pBaseDate.DayEto
+        Dim intShiftDays As Integer = 0
+        Dim intBackDays As Integer = pBaseDate.DayEto * -1
+        Dim intForwardDays As Integer = 60 - pBaseDate.DayEto
 
-        If (intAfterDay + intOldDay >= 0) Then
-            intBeforeDay = intAfterDay
+        If (intBackDays + intForwardDays >= 0) Then
+            intShiftDays = intBackDays
         Else
-            intBeforeDay = intOldDay
+            intShiftDays = intForwardDays
         End If
 
-        Dim sStartDate As stDayInfo = GetDateInfoByDate(pBaseDate.Day, intBeforeDay + 1)
+        Dim sStartDate As stDayInfo = GetDateInfoByDate(pBaseDate.Day, intShiftDays + 1)
         sStartDate.DayType = pType
 
         Return sStartDate
@@ -409,12 +409,12 @@ Public Class clsDayKyusei
 
         ' The starts are checked from latest to earliest, so the latest start on or before the
         ' target wins. An extra period replaces its main one only from its own start.
-        If (True = (dtTarget >= sYouton.Day)) Then
+        If dtTarget >= sYouton.Day Then
             With sYouton
                 intType = .DayType
                 intDiff = DateDiff(DateInterval.Day, .Day, dtTarget)
             End With
-        ElseIf (True = (dtTarget >= sInton.Day)) Then
+        ElseIf dtTarget >= sInton.Day Then
             Dim bHit As Boolean = False
             If (sInYouUruu.DayType <> enmDayType.None) AndAlso (dtTarget >= sInYouUruu.Day) Then
                 bHit = True
@@ -430,7 +430,7 @@ Public Class clsDayKyusei
                     intDiff = DateDiff(DateInterval.Day, .Day, dtTarget)
                 End With
             End If
-        ElseIf (True = (dtTarget >= sYoutonLast.Day)) Then
+        ElseIf dtTarget >= sYoutonLast.Day Then
             Dim bHit As Boolean = False
             If (sYouInUruu.DayType <> enmDayType.None) AndAlso (dtTarget >= sYouInUruu.Day) Then
                 bHit = True

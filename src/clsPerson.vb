@@ -89,8 +89,8 @@ Public Class clsPerson
         pCopy.strPath = Me.strPath
 
         If Me.cEvents.Count > 0 Then
-            For Each operativeClass As clsEvents In Me.cEvents
-                pCopy.cEvents.Add(operativeClass.Clone)
+            For Each cEvent As clsEvents In Me.cEvents
+                pCopy.cEvents.Add(cEvent.Clone)
             Next
         End If
 

@@ -105,7 +105,7 @@ Public Class frmDalrodor
         SetSync()
     End Sub
 
-    Private Sub btnDisplay_Click(sender As Object, e As EventArgs) Handles btnShow.Click
+    Private Sub btnShow_Click(sender As Object, e As EventArgs) Handles btnShow.Click
         bAllShow = (Not bAllShow)
         SetShow()
     End Sub
@@ -279,27 +279,26 @@ Public Class frmDalrodor
         ' updated.
         If bCertified = False Then Exit Sub
 
-        Dim toMain As Control = flpMain
-        Dim intMax As Integer = toMain.Controls.Count
+        Dim intMax As Integer = flpMain.Controls.Count
         If intMax > 0 Then
-            Dim uctOrg As ucDalrodorBoard = toMain.Controls(0)
+            Dim uctOrg As ucDalrodorBoard = flpMain.Controls(0)
             uctOrg.CanUp = False
             uctOrg.SetUpsideWaveOuter(0)
             Dim intPrvWaveOuter As Integer = uctOrg.WaveOuter
             If intMax > 1 Then
                 uctOrg.CanDown = True
-                uctOrg.SetDownsideWaveOuter(CType(toMain.Controls(1), ucDalrodorBoard).WaveOuter)
+                uctOrg.SetDownsideWaveOuter(CType(flpMain.Controls(1), ucDalrodorBoard).WaveOuter)
                 ' This loop handles only the middle panels. With two panels it does not run, and
                 ' index 1 is treated as the last panel.
                 For intLoop As Integer = 1 To intMax - 2
-                    uctOrg = toMain.Controls(intLoop)
+                    uctOrg = flpMain.Controls(intLoop)
                     uctOrg.CanUp = True
                     uctOrg.CanDown = True
                     uctOrg.SetUpsideWaveOuter(intPrvWaveOuter)
-                    uctOrg.SetDownsideWaveOuter(CType(toMain.Controls(intLoop + 1), ucDalrodorBoard).WaveOuter)
+                    uctOrg.SetDownsideWaveOuter(CType(flpMain.Controls(intLoop + 1), ucDalrodorBoard).WaveOuter)
                     intPrvWaveOuter = uctOrg.WaveOuter
                 Next
-                uctOrg = toMain.Controls(intMax - 1)
+                uctOrg = flpMain.Controls(intMax - 1)
                 uctOrg.CanUp = True
                 uctOrg.CanDown = False
                 uctOrg.SetUpsideWaveOuter(intPrvWaveOuter)

@@ -200,13 +200,13 @@ Public Class frmSelect
     ''' </summary>
     Private Function LoadFile(ByVal pExt As String) As List(Of clsItem)
         Dim pItems As New List(Of clsItem)
-        Dim strTemp(-1) As String
+        Dim strFiles() As String
         Dim intCnt As Integer
 
-        strTemp = System.IO.Directory.GetFiles(strPath, "*" & pExt)
-        If strTemp.Count > 0 Then
-            For intCnt = 0 To strTemp.Count - 1
-                Dim strFile As String = System.IO.Path.GetFileName(strTemp(intCnt))
+        strFiles = System.IO.Directory.GetFiles(strPath, "*" & pExt)
+        If strFiles.Count > 0 Then
+            For intCnt = 0 To strFiles.Count - 1
+                Dim strFile As String = System.IO.Path.GetFileName(strFiles(intCnt))
                 Select Case pExt
                     Case ".tgp"
                         Dim pGroup As clsGroup = cFileIO.ReadGroupData(strFile)

@@ -97,10 +97,10 @@ Public Class frmSettings
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub btnApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApply.Click
-        Dim cColorType As Integer
-        cColorType = 0
-        Dim cZoom As Integer
-        cZoom = 0
+        Dim intColorType As Integer
+        intColorType = 0
+        Dim intZoom As Integer
+        intZoom = 0
 
         '資格設定がされていない場合、キャンセル
         If cSettings.Rank < 0 Then
@@ -112,24 +112,24 @@ Public Class frmSettings
         '色設定
         Select Case True
             Case rdoColor1.Checked
-                cColorType = 1
+                intColorType = 1
             Case rdoColor2.Checked
-                cColorType = 2
+                intColorType = 2
             Case rdoColor3.Checked
-                cColorType = 3
+                intColorType = 3
         End Select
-        cColor.ColorSet = cColorType
+        cColor.ColorSet = intColorType
 
-        cSettings.ColorType = cColorType
+        cSettings.ColorType = intColorType
 
         '表示サイズ設定
         Select Case True
             Case rdoNormal.Checked
-                cZoom = 0
+                intZoom = 0
             Case rdoZoom.Checked
-                cZoom = 1
+                intZoom = 1
         End Select
-        cSettings.Zoom = cZoom
+        cSettings.Zoom = intZoom
 
         cSettings.Save()
 
