@@ -1225,7 +1225,7 @@ Public Class ucDalrodorBoard
     ''' equivalent.
     ''' </summary>
     Private Function wpYearY(ByVal pYear As Integer, Optional ByVal pRange As Integer = 80) As Double
-        Return Sin(6.283185307179586 / pRange * (pYear Mod pRange))
+        Return Sin(2 * PI / pRange * (pYear Mod pRange))
     End Function
 
     Private Sub SetWaveGraph(ByVal pGraph As clsGraph)
@@ -1342,7 +1342,7 @@ Public Class ucDalrodorBoard
                     ' Maps point i to a wp list index. Point 1 lies at column AGE_BUFFER +
                     ' wpShiftYearOut, which is list index IMG_BUFFER plus that column.
                     intIndex = i + IMG_BUFFER + AGE_BUFFER + wpShiftYearOut - 1
-                    If wpAge(intIndex) >= 0 And wpAge(intIndex) < 120 Then
+                    If wpAge(intIndex) >= 0 And wpAge(intIndex) < AGE_RANGE Then
                         ' Only the first year of each new step value is labelled. intBefOut starts
                         ' at 0, so the first step is labelled unless its value is 0. Two-digit
                         ' values move 2 px instead of 6.
@@ -1380,7 +1380,7 @@ Public Class ucDalrodorBoard
                 '1年毎に表示し、高さを決める
                 For i As Integer = 1 To pPos.Count - 2
                     intIndex = i + IMG_BUFFER + AGE_BUFFER + wpShiftYearOut - 1
-                    If wpAge(intIndex) >= 0 And wpAge(intIndex) <= 120 Then
+                    If wpAge(intIndex) >= 0 And wpAge(intIndex) <= AGE_RANGE Then
                         ' Year labels alternate by 15 px vertically so that neighbouring years do
                         ' not overlap.
                         .DrawString(wpYear(intIndex).ToString, fnNormal, _
@@ -1390,7 +1390,7 @@ Public Class ucDalrodorBoard
 
                         ' Ages 0 to 120 get year and age labels, but only ages below 120 get
                         ' values.
-                        If wpAge(intIndex) < 120 Then
+                        If wpAge(intIndex) < AGE_RANGE Then
                             ' A WP_9_CYCLE value of 5 is left blank, matching the "_" in the
                             ' tooltips.
                             If Not (clsDalrodor.WP_9_CYCLE(wp9Cycle(intIndex)) = 5) Then
@@ -1553,16 +1553,16 @@ Public Class ucDalrodorBoard
             Dim gCycle_Base As Graphics = Graphics.FromImage(imgCycle_Base)
             With gCycle_Base
                 '枠線を置く
-                Dim aryAttributes As New ImageAttributes
+                Dim imgAttributes As New ImageAttributes
                 ' Black becomes transparent when imgCycle_Black is drawn over the bars. Only the
                 ' two black half-ellipses let the coloured bars show, and the white elsewhere
                 ' covers them, so the bars end up clipped to the ellipse shapes.
-                aryAttributes.SetColorKey(Color.Black, Color.Black)
+                imgAttributes.SetColorKey(Color.Black, Color.Black)
                 Dim d As Integer
 
                 .DrawImage(imgCycleWave, New Point(0, 0))
                 .DrawImage(imgCycle_Black, New Rectangle(0, 0, imgCycle_Black.Width, imgCycle_Black.Height), _
-                           0, 0, imgCycle_Black.Width, imgCycle_Black.Height, GraphicsUnit.Pixel, aryAttributes)
+                           0, 0, imgCycle_Black.Width, imgCycle_Black.Height, GraphicsUnit.Pixel, imgAttributes)
 
 
                 '0年(px)のライン
@@ -1618,7 +1618,7 @@ Public Class ucDalrodorBoard
             If intIdx > -1 Then
                 ' Only ages 0 to 120 are drawn, which keeps the -9 cycle entries of the padding
                 ' out of the rotation below.
-                If wpAge(intIdx) >= 0 And wpAge(intIdx) <= 120 Then
+                If wpAge(intIdx) >= 0 And wpAge(intIdx) <= AGE_RANGE Then
                     .DrawString(String.Format("{0,4}歳", wpAge(intIdx)), fnStd, _
                                     Brushes.Black, intDBefore, intDCycle)
                     For i As Integer = 0 To 8

@@ -483,10 +483,10 @@ Public Class ucDalrodorBoard1st
                 .DrawLine(myPen, wavePOut(i).X, baseY, wavePOut(i).X, wavePOut(i).Y)
                 ' Leading padding entries have negative ages, so this test keeps their -9 cycle
                 ' out of WP_9_CYCLE.
-                If wpAge(wpix) >= 0 And wpAge(wpix) <= 120 Then
+                If wpAge(wpix) >= 0 And wpAge(wpix) <= AGE_RANGE Then
                     .DrawString(wpYear(wpix).ToString, myFont, Brushes.Black, wavePOut(i).X - 2, myXY2 + (i Mod 2) * 10)
                     .DrawString(wpAge(wpix).ToString.PadLeft(3), myFont, Brushes.Black, wavePOut(i).X, myXY3)
-                    If wpAge(wpix) < 120 Then
+                    If wpAge(wpix) < AGE_RANGE Then
                         If clsDalrodor.WP_9_CYCLE(wp9Cycle(wpix)) <> 5 Then _
                             .DrawString(clsDalrodor.WP_9_CYCLE(wp9Cycle(wpix)).ToString, myFont, Brushes.Black, wavePOut(i).X + 6, myXY4)
                         .DrawString(wpInVal(wpix).X.ToString, myFont, Brushes.DarkGreen, wavePOut(i).X + 4, myXY5)
@@ -555,7 +555,7 @@ Public Class ucDalrodorBoard1st
             Next
 
             Dim pYearIdx As Integer = wpYear.IndexOf(pYear)
-            If pYearIdx > -1 AndAlso (wpAge(pYearIdx) >= 0 And wpAge(pYearIdx) <= 120) Then
+            If pYearIdx > -1 AndAlso (wpAge(pYearIdx) >= 0 And wpAge(pYearIdx) <= AGE_RANGE) Then
                 .DrawString(String.Format("{0,4}歳", wpAge(pYearIdx)), myFont, Brushes.Black, posX, baseNY)
                 For i As Integer = 0 To 8
                     Dim col As Integer = (wp9Cycle(pYearIdx) + i + 5) Mod 9
