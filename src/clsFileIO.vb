@@ -153,8 +153,6 @@ Public Class clsFileIO
 
                 .SetFileIO(Me)
 
-                .Common = .Common
-
                 If pNew Then
                     .MakeKey()
                 End If
@@ -269,8 +267,6 @@ Public Class clsFileIO
                 End If
 
                 .SetFileIO(Me)
-
-                .Common = .Common
 
                 If pNew Then
                     .MakeKey()
