@@ -50,7 +50,7 @@ Partial Class frmKoyomi
         Me.colYearEto = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.colMonthEto = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.colDayEto = New System.Windows.Forms.DataGridViewTextBoxColumn
-        Me.colMoonZidiac = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.colMoonZodiac = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.colMoonAge = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.colMoonAgeQuarter = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.colMoonAgeFull = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -90,7 +90,7 @@ Partial Class frmKoyomi
         DataGridViewCellStyle41.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.grdDayInfo.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle41
         Me.grdDayInfo.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grdDayInfo.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colLong, Me.colZodiac, Me.colSekki, Me.colYear, Me.colMonth, Me.colDay, Me.colYoubi, Me.colWaveOuter, Me.colYearKyusei, Me.colMonthKyusei, Me.colDayKyusei, Me.colYearEto, Me.colMonthEto, Me.colDayEto, Me.colMoonZidiac, Me.colMoonAge, Me.colMoonAgeQuarter, Me.colMoonAgeFull})
+        Me.grdDayInfo.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colLong, Me.colZodiac, Me.colSekki, Me.colYear, Me.colMonth, Me.colDay, Me.colYoubi, Me.colWaveOuter, Me.colYearKyusei, Me.colMonthKyusei, Me.colDayKyusei, Me.colYearEto, Me.colMonthEto, Me.colDayEto, Me.colMoonZodiac, Me.colMoonAge, Me.colMoonAgeQuarter, Me.colMoonAgeFull})
         Me.grdDayInfo.Location = New System.Drawing.Point(12, 50)
         Me.grdDayInfo.Name = "grdDayInfo"
         Me.grdDayInfo.ReadOnly = true
@@ -278,14 +278,14 @@ Partial Class frmKoyomi
         Me.colDayEto.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.colDayEto.Width = 47
         '
-        'colMoonZidiac
+        'colMoonZodiac
         '
-        Me.colMoonZidiac.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        Me.colMoonZidiac.Frozen = true
-        Me.colMoonZidiac.HeaderText = "月星座"
-        Me.colMoonZidiac.Name = "colMoonZidiac"
-        Me.colMoonZidiac.ReadOnly = true
-        Me.colMoonZidiac.Width = 47
+        Me.colMoonZodiac.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.colMoonZodiac.Frozen = true
+        Me.colMoonZodiac.HeaderText = "月星座"
+        Me.colMoonZodiac.Name = "colMoonZodiac"
+        Me.colMoonZodiac.ReadOnly = true
+        Me.colMoonZodiac.Width = 47
         '
         'colMoonAge
         '
@@ -514,7 +514,7 @@ End Sub
     Friend WithEvents colYearEto As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colMonthEto As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colDayEto As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents colMoonZidiac As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colMoonZodiac As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colMoonAge As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colMoonAgeQuarter As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colMoonAgeFull As System.Windows.Forms.DataGridViewTextBoxColumn
